@@ -156,8 +156,8 @@ Namespace SyvovexService
     <System.Diagnostics.DebuggerStepThroughAttribute(),  _
      System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0")>  _
     Public Class InvoiceAPIClient
-        Inherits System.ServiceModel.ClientBase(Of InvPost.SyvovexService.InvoiceAPI)
-        Implements InvPost.SyvovexService.InvoiceAPI
+        Inherits System.ServiceModel.ClientBase(Of InvPost.SyvovexServiceTest.InvoiceAPI)
+        Implements InvPost.SyvovexServiceTest.InvoiceAPI
         
         ''' <summary>
         ''' Reads the endpoint for this contract from configuration. It throws if the config has no
@@ -191,7 +191,7 @@ Namespace SyvovexService
         End Sub
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function UploadCancelInvoice(ByVal request As InvPost.SyvovexService.UploadCancelInvoiceRequest) As InvPost.SyvovexService.UploadCancelInvoiceResponse Implements InvPost.SyvovexService.InvoiceAPI.UploadCancelInvoice
+        Public Function UploadCancelInvoice(ByVal request As InvPost.SyvovexServiceTest.UploadCancelInvoiceRequest) As InvPost.SyvovexServiceTest.UploadCancelInvoiceResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.UploadCancelInvoice
             ' The channel is opened on first use of Channel. The call blocks until a reply arrives
             ' or the binding timeout expires. Service faults surface as FaultException, and
             ' transport failures as CommunicationException or TimeoutException.
@@ -204,7 +204,7 @@ Namespace SyvovexService
         ''' Order values.
         ''' </summary>
         Public Function UploadCancelInvoice(ByVal invoicexml As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.UploadCancelInvoiceRequest = New InvPost.SyvovexService.UploadCancelInvoiceRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.UploadCancelInvoiceRequest = New InvPost.SyvovexServiceTest.UploadCancelInvoiceRequest()
             inValue.invoicexml = invoicexml
             inValue.officeid = officeid
             inValue.posno = posno
@@ -212,29 +212,29 @@ Namespace SyvovexService
             ' Casting Me to InvoiceAPI sends the call through the interface, which is implemented
             ' by the typed overload that takes the request object. The call therefore reaches the
             ' channel and does not recurse into this string overload.
-            Dim retVal As InvPost.SyvovexService.UploadCancelInvoiceResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).UploadCancelInvoice(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.UploadCancelInvoiceResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).UploadCancelInvoice(inValue)
             ' The reply string is passed through unparsed. It is Nothing when the response carries
             ' no return element.
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function UploadCancelAllowance(ByVal request As InvPost.SyvovexService.UploadCancelAllowanceRequest) As InvPost.SyvovexService.UploadCancelAllowanceResponse Implements InvPost.SyvovexService.InvoiceAPI.UploadCancelAllowance
+        Public Function UploadCancelAllowance(ByVal request As InvPost.SyvovexServiceTest.UploadCancelAllowanceRequest) As InvPost.SyvovexServiceTest.UploadCancelAllowanceResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.UploadCancelAllowance
             Return MyBase.Channel.UploadCancelAllowance(request)
         End Function
         
         Public Function UploadCancelAllowance(ByVal allowancexml As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.UploadCancelAllowanceRequest = New InvPost.SyvovexService.UploadCancelAllowanceRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.UploadCancelAllowanceRequest = New InvPost.SyvovexServiceTest.UploadCancelAllowanceRequest()
             inValue.allowancexml = allowancexml
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.UploadCancelAllowanceResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).UploadCancelAllowance(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.UploadCancelAllowanceResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).UploadCancelAllowance(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function ApplyInvoiceNumber(ByVal request As InvPost.SyvovexService.ApplyInvoiceNumberRequest) As InvPost.SyvovexService.ApplyInvoiceNumberResponse Implements InvPost.SyvovexService.InvoiceAPI.ApplyInvoiceNumber
+        Public Function ApplyInvoiceNumber(ByVal request As InvPost.SyvovexServiceTest.ApplyInvoiceNumberRequest) As InvPost.SyvovexServiceTest.ApplyInvoiceNumberResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.ApplyInvoiceNumber
             Return MyBase.Channel.ApplyInvoiceNumber(request)
         End Function
         
@@ -243,18 +243,18 @@ Namespace SyvovexService
         ''' happens here, so the caller must already supply the service's format.
         ''' </summary>
         Public Function ApplyInvoiceNumber(ByVal year As String, ByVal month As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.ApplyInvoiceNumberRequest = New InvPost.SyvovexService.ApplyInvoiceNumberRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.ApplyInvoiceNumberRequest = New InvPost.SyvovexServiceTest.ApplyInvoiceNumberRequest()
             inValue.year = year
             inValue.month = month
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.ApplyInvoiceNumberResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).ApplyInvoiceNumber(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.ApplyInvoiceNumberResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).ApplyInvoiceNumber(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function DateTimeSync(ByVal request As InvPost.SyvovexService.DateTimeSyncRequest) As InvPost.SyvovexService.DateTimeSyncResponse Implements InvPost.SyvovexService.InvoiceAPI.DateTimeSync
+        Public Function DateTimeSync(ByVal request As InvPost.SyvovexServiceTest.DateTimeSyncRequest) As InvPost.SyvovexServiceTest.DateTimeSyncResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.DateTimeSync
             Return MyBase.Channel.DateTimeSync(request)
         End Function
         
@@ -263,16 +263,16 @@ Namespace SyvovexService
         ''' are left to the caller.
         ''' </summary>
         Public Function DateTimeSync(ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.DateTimeSyncRequest = New InvPost.SyvovexService.DateTimeSyncRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.DateTimeSyncRequest = New InvPost.SyvovexServiceTest.DateTimeSyncRequest()
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.DateTimeSyncResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).DateTimeSync(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.DateTimeSyncResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).DateTimeSync(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function TakeInvoiceNumber(ByVal request As InvPost.SyvovexService.TakeInvoiceNumberRequest) As InvPost.SyvovexService.TakeInvoiceNumberResponse Implements InvPost.SyvovexService.InvoiceAPI.TakeInvoiceNumber
+        Public Function TakeInvoiceNumber(ByVal request As InvPost.SyvovexServiceTest.TakeInvoiceNumberRequest) As InvPost.SyvovexServiceTest.TakeInvoiceNumberResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.TakeInvoiceNumber
             Return MyBase.Channel.TakeInvoiceNumber(request)
         End Function
         
@@ -281,17 +281,17 @@ Namespace SyvovexService
         ''' before sending.
         ''' </summary>
         Public Function TakeInvoiceNumber(ByVal applyid As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.TakeInvoiceNumberRequest = New InvPost.SyvovexService.TakeInvoiceNumberRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.TakeInvoiceNumberRequest = New InvPost.SyvovexServiceTest.TakeInvoiceNumberRequest()
             inValue.applyid = applyid
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.TakeInvoiceNumberResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).TakeInvoiceNumber(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.TakeInvoiceNumberResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).TakeInvoiceNumber(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function UploadInvoice(ByVal request As InvPost.SyvovexService.UploadInvoiceRequest) As InvPost.SyvovexService.UploadInvoiceResponse Implements InvPost.SyvovexService.InvoiceAPI.UploadInvoice
+        Public Function UploadInvoice(ByVal request As InvPost.SyvovexServiceTest.UploadInvoiceRequest) As InvPost.SyvovexServiceTest.UploadInvoiceResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.UploadInvoice
             Return MyBase.Channel.UploadInvoice(request)
         End Function
         
@@ -300,17 +300,17 @@ Namespace SyvovexService
         ''' client does not validate it.
         ''' </summary>
         Public Function UploadInvoice(ByVal invoicexml As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.UploadInvoiceRequest = New InvPost.SyvovexService.UploadInvoiceRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.UploadInvoiceRequest = New InvPost.SyvovexServiceTest.UploadInvoiceRequest()
             inValue.invoicexml = invoicexml
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.UploadInvoiceResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).UploadInvoice(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.UploadInvoiceResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).UploadInvoice(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function QueryLoveCode(ByVal request As InvPost.SyvovexService.QueryLoveCodeRequest) As InvPost.SyvovexService.QueryLoveCodeResponse Implements InvPost.SyvovexService.InvoiceAPI.QueryLoveCode
+        Public Function QueryLoveCode(ByVal request As InvPost.SyvovexServiceTest.QueryLoveCodeRequest) As InvPost.SyvovexServiceTest.QueryLoveCodeResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.QueryLoveCode
             Return MyBase.Channel.QueryLoveCode(request)
         End Function
         
@@ -319,30 +319,30 @@ Namespace SyvovexService
         ''' result.
         ''' </summary>
         Public Function QueryLoveCode(ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.QueryLoveCodeRequest = New InvPost.SyvovexService.QueryLoveCodeRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.QueryLoveCodeRequest = New InvPost.SyvovexServiceTest.QueryLoveCodeRequest()
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.QueryLoveCodeResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).QueryLoveCode(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.QueryLoveCodeResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).QueryLoveCode(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function QueryOfficeInfo(ByVal request As InvPost.SyvovexService.QueryOfficeInfoRequest) As InvPost.SyvovexService.QueryOfficeInfoResponse Implements InvPost.SyvovexService.InvoiceAPI.QueryOfficeInfo
+        Public Function QueryOfficeInfo(ByVal request As InvPost.SyvovexServiceTest.QueryOfficeInfoRequest) As InvPost.SyvovexServiceTest.QueryOfficeInfoResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.QueryOfficeInfo
             Return MyBase.Channel.QueryOfficeInfo(request)
         End Function
         
         Public Function QueryOfficeInfo(ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.QueryOfficeInfoRequest = New InvPost.SyvovexService.QueryOfficeInfoRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.QueryOfficeInfoRequest = New InvPost.SyvovexServiceTest.QueryOfficeInfoRequest()
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.QueryOfficeInfoResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).QueryOfficeInfo(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.QueryOfficeInfoResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).QueryOfficeInfo(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function UploadAllowance(ByVal request As InvPost.SyvovexService.UploadAllowanceRequest) As InvPost.SyvovexService.UploadAllowanceResponse Implements InvPost.SyvovexService.InvoiceAPI.UploadAllowance
+        Public Function UploadAllowance(ByVal request As InvPost.SyvovexServiceTest.UploadAllowanceRequest) As InvPost.SyvovexServiceTest.UploadAllowanceResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.UploadAllowance
             Return MyBase.Channel.UploadAllowance(request)
         End Function
         
@@ -350,17 +350,17 @@ Namespace SyvovexService
         ''' The allowance XML is passed through unchanged as a string element.
         ''' </summary>
         Public Function UploadAllowance(ByVal allowancexml As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.UploadAllowanceRequest = New InvPost.SyvovexService.UploadAllowanceRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.UploadAllowanceRequest = New InvPost.SyvovexServiceTest.UploadAllowanceRequest()
             inValue.allowancexml = allowancexml
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.UploadAllowanceResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).UploadAllowance(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.UploadAllowanceResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).UploadAllowance(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function UploadVoidInvoice(ByVal request As InvPost.SyvovexService.UploadVoidInvoiceRequest) As InvPost.SyvovexService.UploadVoidInvoiceResponse Implements InvPost.SyvovexService.InvoiceAPI.UploadVoidInvoice
+        Public Function UploadVoidInvoice(ByVal request As InvPost.SyvovexServiceTest.UploadVoidInvoiceRequest) As InvPost.SyvovexServiceTest.UploadVoidInvoiceResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.UploadVoidInvoice
             Return MyBase.Channel.UploadVoidInvoice(request)
         End Function
         
@@ -369,17 +369,17 @@ Namespace SyvovexService
         ''' for cancellations. The method name is the only thing that distinguishes them.
         ''' </summary>
         Public Function UploadVoidInvoice(ByVal invoicexml As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.UploadVoidInvoiceRequest = New InvPost.SyvovexService.UploadVoidInvoiceRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.UploadVoidInvoiceRequest = New InvPost.SyvovexServiceTest.UploadVoidInvoiceRequest()
             inValue.invoicexml = invoicexml
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.UploadVoidInvoiceResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).UploadVoidInvoice(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.UploadVoidInvoiceResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).UploadVoidInvoice(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function QueryInvoiceStatus(ByVal request As InvPost.SyvovexService.QueryInvoiceStatusRequest) As InvPost.SyvovexService.QueryInvoiceStatusResponse Implements InvPost.SyvovexService.InvoiceAPI.QueryInvoiceStatus
+        Public Function QueryInvoiceStatus(ByVal request As InvPost.SyvovexServiceTest.QueryInvoiceStatusRequest) As InvPost.SyvovexServiceTest.QueryInvoiceStatusResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.QueryInvoiceStatus
             Return MyBase.Channel.QueryInvoiceStatus(request)
         End Function
         
@@ -387,18 +387,18 @@ Namespace SyvovexService
         ''' invoicedate is forwarded exactly as given. Its format is not checked here.
         ''' </summary>
         Public Function QueryInvoiceStatus(ByVal invoicenumber As String, ByVal invoicedate As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.QueryInvoiceStatusRequest = New InvPost.SyvovexService.QueryInvoiceStatusRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.QueryInvoiceStatusRequest = New InvPost.SyvovexServiceTest.QueryInvoiceStatusRequest()
             inValue.invoicenumber = invoicenumber
             inValue.invoicedate = invoicedate
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.QueryInvoiceStatusResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).QueryInvoiceStatus(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.QueryInvoiceStatusResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).QueryInvoiceStatus(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function RegisterInvoiceNumber(ByVal request As InvPost.SyvovexService.RegisterInvoiceNumberRequest) As InvPost.SyvovexService.RegisterInvoiceNumberResponse Implements InvPost.SyvovexService.InvoiceAPI.RegisterInvoiceNumber
+        Public Function RegisterInvoiceNumber(ByVal request As InvPost.SyvovexServiceTest.RegisterInvoiceNumberRequest) As InvPost.SyvovexServiceTest.RegisterInvoiceNumberResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.RegisterInvoiceNumber
             Return MyBase.Channel.RegisterInvoiceNumber(request)
         End Function
         
@@ -407,19 +407,19 @@ Namespace SyvovexService
         ''' officeid.
         ''' </summary>
         Public Function RegisterInvoiceNumber(ByVal year As String, ByVal month As String, ByVal invoicetype As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.RegisterInvoiceNumberRequest = New InvPost.SyvovexService.RegisterInvoiceNumberRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.RegisterInvoiceNumberRequest = New InvPost.SyvovexServiceTest.RegisterInvoiceNumberRequest()
             inValue.year = year
             inValue.month = month
             inValue.invoicetype = invoicetype
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.RegisterInvoiceNumberResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).RegisterInvoiceNumber(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.RegisterInvoiceNumberResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).RegisterInvoiceNumber(inValue)
             Return retVal.[return]
         End Function
         
         <System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Public Function CheckInvoiceNumber(ByVal request As InvPost.SyvovexService.CheckInvoiceNumberRequest) As InvPost.SyvovexService.CheckInvoiceNumberResponse Implements InvPost.SyvovexService.InvoiceAPI.CheckInvoiceNumber
+        Public Function CheckInvoiceNumber(ByVal request As InvPost.SyvovexServiceTest.CheckInvoiceNumberRequest) As InvPost.SyvovexServiceTest.CheckInvoiceNumberResponse Implements InvPost.SyvovexServiceTest.InvoiceAPI.CheckInvoiceNumber
             Return MyBase.Channel.CheckInvoiceNumber(request)
         End Function
         
@@ -428,12 +428,12 @@ Namespace SyvovexService
         ''' still compiles.
         ''' </summary>
         Public Function CheckInvoiceNumber(ByVal applyid As String, ByVal officeid As String, ByVal posno As String, ByVal posid As String) As String
-            Dim inValue As InvPost.SyvovexService.CheckInvoiceNumberRequest = New InvPost.SyvovexService.CheckInvoiceNumberRequest()
+            Dim inValue As InvPost.SyvovexServiceTest.CheckInvoiceNumberRequest = New InvPost.SyvovexServiceTest.CheckInvoiceNumberRequest()
             inValue.applyid = applyid
             inValue.officeid = officeid
             inValue.posno = posno
             inValue.posid = posid
-            Dim retVal As InvPost.SyvovexService.CheckInvoiceNumberResponse = CType(Me,InvPost.SyvovexService.InvoiceAPI).CheckInvoiceNumber(inValue)
+            Dim retVal As InvPost.SyvovexServiceTest.CheckInvoiceNumberResponse = CType(Me,InvPost.SyvovexServiceTest.InvoiceAPI).CheckInvoiceNumber(inValue)
             Return retVal.[return]
         End Function
     End Class

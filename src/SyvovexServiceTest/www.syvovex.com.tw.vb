@@ -516,4 +516,144 @@ Namespace SyvovexServiceTest
         End Sub
     End Class
     
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="QueryOfficeInfoResponse", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class QueryOfficeInfoResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public [return] As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal [return] As String)
+            MyBase.New
+            Me.[return] = [return]
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="QueryLoveCode", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class QueryLoveCodeRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public officeid As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public posno As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=2),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public posid As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal officeid As String, ByVal posno As String, ByVal posid As String)
+            MyBase.New
+            Me.officeid = officeid
+            Me.posno = posno
+            Me.posid = posid
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="UploadCancelAllowanceResponse", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class UploadCancelAllowanceResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public [return] As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal [return] As String)
+            MyBase.New
+            Me.[return] = [return]
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="UploadInvoiceResponse", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class UploadInvoiceResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public [return] As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal [return] As String)
+            MyBase.New
+            Me.[return] = [return]
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="DateTimeSync", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class DateTimeSyncRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public officeid As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public posno As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=2),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public posid As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal officeid As String, ByVal posno As String, ByVal posid As String)
+            MyBase.New
+            Me.officeid = officeid
+            Me.posno = posno
+            Me.posid = posid
+        End Sub
+    End Class
+    
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="DateTimeSyncResponse", WrapperNamespace:="http://webservice.syvovex.com/", IsWrapped:=true)>  _
+    Partial Public Class DateTimeSyncResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute(Namespace:="http://webservice.syvovex.com/", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public [return] As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal [return] As String)
+            MyBase.New
+            Me.[return] = [return]
+        End Sub
+    End Class
+    
 End Namespace

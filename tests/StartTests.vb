@@ -1,0 +1,25 @@
+Public Class StartTests
+    <Fact>
+    Public Sub UploadWithNoServiceKeepsTheFile()
+        Dim s As New Shop()
+        Dim port = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        port.Start()
+        Dim endPoint = $"http://127.0.0.1:{CType(port.LocalEndpoint, Net.IPEndPoint).Port}/InvoiceEntitySync/InvoiceAPI"
+        port.Stop()
+        s.Ini("Mode=CALVONIA", "EndPoint=" & endPoint, "InvE_Dir=" & s.Inv, "BNO=12345678", "APIPassword=pw")
+        s.Put("2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0", "ADD", "AB12345000.txt")
+        s.Run()
+        Assert.NotEqual("", s.Text("inv", "ADD", "AB12345000.txt"))
+        Assert.Contains("IO錯誤/上傳失敗,發票號碼:AB12345000", s.Text("InvPostErr.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub NoOfficeIdStopsEveryJobButInit()
+        Dim s As New Shop()
+        s.SetReg("SYS", "AP7", "WorkDir", s.Dir)
+        s.SetReg("BK3", "IP", "InvE_Dir", s.Inv)
+        s.Run("getnext", "2026,12")
+        Assert.Contains("未設定客戶統編或未做過初始化", s.Text("InvPostErr.txt"))
+        Assert.False(File.Exists(Path.Combine(s.Inv, "invNOBENext.txt")))
+    End Sub
+End Class
