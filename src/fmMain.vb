@@ -11,6 +11,9 @@ Public Class fmMain
     Dim msVER_ID As String = "R.251112"
     Private Sub initForm()
         On Error GoTo ErrorHandler
+        ' The service calls below block this thread; Mono's WCF would post their completions to the
+        ' WinForms context of this thread, which nothing pumps, and wait until the timeout.
+        Threading.SynchronizationContext.SetSynchronizationContext(Nothing)
         gINIFile = App.Path & "\" & App.EXEName & ".ini"
 
         '20151124
@@ -218,7 +221,7 @@ ErrorHandler:
             Exit Function
         End If
 
-        stAll = msProduct.Split(vbCrLf)
+        stAll = Split(msProduct, vbCrLf)
         xmlContent = New Text.StringBuilder
         stQuote = Chr(34)
         stems = Split(stAll(0), ",")
@@ -477,7 +480,7 @@ ErrorHandler:
             Exit Function
         End If
 
-        stAll = msProduct.Split(vbCrLf)
+        stAll = Split(msProduct, vbCrLf)
         xmlContent = New Text.StringBuilder
         mstQuote = Chr(34)
         stems = Split(stAll(0), ",")
