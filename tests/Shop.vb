@@ -8,48 +8,89 @@ Public Class Shop
     Public ReadOnly Home As String = Path.Combine(Dir, "home")
     Public ReadOnly Inv As String = Path.Combine(Dir, "inv")
 
+    Public ReadOnly Port As Integer = FreePort()
+    Public ReadOnly Property EndPoint As String = $"http://127.0.0.1:{Port}/InvoiceEntitySync/InvoiceAPI"
+
+    ' One X server for the whole run: WinForms under Mono needs a display.
+    Private Shared ReadOnly Display As String = StartXvfb()
+
+    Private Shared Function StartXvfb() As String
+        Dim x = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp") With {.RedirectStandardOutput = True})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() x.Kill()
+        Return ":" & x.StandardOutput.ReadLine() ' written once it takes clients
+    End Function
+
     Public Sub New()
         Dim root = AppContext.BaseDirectory
         Do Until File.Exists(Path.Combine(root, "src", "InvPost.vbproj"))
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         Loop
         Directory.CreateDirectory(Home)
-        For Each f In Directory.GetFiles(Path.Combine(root, "src", "bin", "Release", "net48"))
-            File.Copy(f, Path.Combine(Dir, Path.GetFileName(f)))
+        For Each f In {"InvPost.exe", "InvPost.exe.config"}
+            File.Copy(Path.Combine(root, "src", "bin", "Release", "net48", f), Path.Combine(Dir, f))
         Next
     End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+    End Function
 
     ' InvPost.ini beside the exe, for CALVONIA mode or just the EndPoint.
     Public Sub Ini(ParamArray lines() As String)
         File.WriteAllLines(Path.Combine(Dir, "InvPost.ini"), lines)
     End Sub
 
+    ' CALVONIA mode for an office of the stand-in's offices.txt.
+    Public Sub Calvonia(Optional bno As String = "12345678", Optional password As String = "pw1234")
+        Ini("Mode=CALVONIA", "EndPoint=" & EndPoint, "InvE_Dir=" & Inv, "BNO=" & bno, "APIPassword=" & password)
+    End Sub
+
+    ' The invoice numbers of the block that a getnext run took.
+    Public Function Numbers() As String()
+        Dim f = Text("inv", "invNOBENext.txt").Split(","c)
+        Return Enumerable.Range(CInt(f(0).Substring(2)), 50).Select(Function(n) f(0).Substring(0, 2) & n.ToString("D8")).ToArray()
+    End Function
+
     ' What the POS software writes with SaveSetting(app, section, name, value).
     Public Sub SetReg(app As String, section As String, name As String, value As String)
-        Dim d = Path.Combine(Home, ".mono", "registry", "CurrentUser", "software", "vb and vba program settings", app.ToLower, section.ToLower)
-        Directory.CreateDirectory(d)
-        Dim x = New XElement("values", New XElement("value", New XAttribute("name", name), New XAttribute("type", "string"), value))
-        x.Save(Path.Combine(d, "values.xml"))
+        Dim f = RegFile(app, section)
+        Directory.CreateDirectory(Path.GetDirectoryName(f))
+        Dim x = If(File.Exists(f), XElement.Load(f), New XElement("values"))
+        x.Add(New XElement("value", New XAttribute("name", name), New XAttribute("type", "string"), value))
+        x.Save(f)
     End Sub
 
     Public Function GetReg(app As String, section As String, name As String) As String
-        Dim f = Path.Combine(Home, ".mono", "registry", "CurrentUser", "software", "vb and vba program settings", app.ToLower, section.ToLower, "values.xml")
+        Dim f = RegFile(app, section)
         If Not File.Exists(f) Then Return Nothing
         Return XElement.Load(f).Elements("value").Where(Function(v) v.@name = name).Select(Function(v) v.Value).FirstOrDefault()
     End Function
 
+    Private Function RegFile(app As String, section As String) As String
+        Return Path.Combine(Home, ".mono", "registry", "CurrentUser", "software", "vb and vba program settings", app.ToLower, section.ToLower, "values.xml")
+    End Function
+
     Public Sub Run(ParamArray args() As String)
-        Dim psi As New ProcessStartInfo("xvfb-run") With {.WorkingDirectory = Dir}
-        For Each a In {"-a", "mono", "InvPost.exe"}.Concat(args)
+        Dim psi As New ProcessStartInfo("mono") With {.WorkingDirectory = Dir}
+        For Each a In {"InvPost.exe"}.Concat(args)
             psi.ArgumentList.Add(a)
         Next
+        psi.Environment("DISPLAY") = Display
         psi.Environment("HOME") = Home
         psi.Environment("MONO_IOMAP") = "all"
         psi.RedirectStandardError = True
-        Using p = Process.Start(psi)
-            Console.Error.WriteLine(p.StandardError.ReadToEnd())
-            Assert.True(p.WaitForExit(120000), "InvPost.exe did not end")
-        End Using
+        ' Now and then Mono's WinForms finds no display at its start, before InvPost does anything:
+        ' that start is tried again.
+        For attempt = 1 To 3
+            Using p = Process.Start(psi)
+                Dim err = p.StandardError.ReadToEnd()
+                Assert.True(p.WaitForExit(120000), "InvPost.exe did not end")
+                If Not err.Contains("Could not open display") Then Exit For
+            End Using
+        Next
     End Sub
 
     ' A file under the shop's folder, "" when it is not there.

@@ -2,11 +2,7 @@ Public Class StartTests
     <Fact>
     Public Sub UploadWithNoServiceKeepsTheFile()
         Dim s As New Shop()
-        Dim port = New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        port.Start()
-        Dim endPoint = $"http://127.0.0.1:{CType(port.LocalEndpoint, Net.IPEndPoint).Port}/InvoiceEntitySync/InvoiceAPI"
-        port.Stop()
-        s.Ini("Mode=CALVONIA", "EndPoint=" & endPoint, "InvE_Dir=" & s.Inv, "BNO=12345678", "APIPassword=pw")
+        s.Calvonia()
         s.Put("2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0", "ADD", "AB12345000.txt")
         s.Run()
         Assert.NotEqual("", s.Text("inv", "ADD", "AB12345000.txt"))

@@ -1,0 +1,92 @@
+Imports InvoiceService
+
+' One test a job, each through the real exe against the stand-in service on a free local port.
+Public Class JobTests
+    Const Line1 = "2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0"
+
+    <Fact>
+    Public Sub InitInCalvoniaMode()
+        Dim s As New Shop()
+        Using svc As New Service(s.Port)
+            s.Calvonia()
+            s.Run("init", "12345678")
+            Dim o = svc.Offices("12345678")
+            Assert.Equal($"12345678,001,{o.QRCode},{o.Name},,,,pw1234", s.Text("inv", "invData.txt"))
+            Assert.Contains("QRCode=" & o.QRCode, s.Text("InvPost.ini"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InitInRegistryMode()
+        Dim s As New Shop()
+        Using svc As New Service(s.Port)
+            s.Ini("EndPoint=" & s.EndPoint)
+            s.SetReg("SYS", "AP7", "WorkDir", s.Dir)
+            s.SetReg("BK3", "IP", "InvE_Dir", s.Inv)
+            s.SetReg("BK3", "SYS", "POSID", "002")
+            s.SetReg("BK3", "IP", "APIPassword", "cafe99")
+            s.Run("init", "87654321")
+            Dim o = svc.Offices("87654321")
+            Assert.Equal($"87654321,002,{o.QRCode},{o.Name},,,,cafe99", s.Text("inv", "invData.txt"))
+            Assert.Equal(o.QRCode, s.GetReg("BK3", "IP", "QRCode"))
+            Assert.Equal("87654321", s.GetReg("BK3", "IP", "BNO"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GetNextAndGetTermTakeTwoBlocks()
+        Dim s As New Shop()
+        Using svc As New Service(s.Port)
+            s.Calvonia()
+            s.Run("getnext", "2026,12")
+            s.Run("getterm", "2026,12")
+            Dim blocks = {"invNOBENext.txt", "invNextTerm.txt"}.Select(Function(f) s.Text("inv", f).Split(","c)).ToArray()
+            For Each f In blocks
+                Dim a = svc.Applies(f(2))
+                Assert.Equal({$"AB{a.First:D8}", $"AB{a.First + 49:D8}", f(2), "115", "12"}, f)
+                Assert.Equal({"115", "12"}, {a.Year, a.Term})
+            Next
+            Assert.NotEqual(blocks(0)(0), blocks(1)(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub UploadsInvoicesAndAllowances()
+        Dim s As New Shop()
+        Using svc As New Service(s.Port)
+            s.Calvonia()
+            s.Run("getnext", "2026,12")
+            Dim no = s.Numbers()
+            s.Put(Line1 & vbCrLf & "牛肉麵:1:80" & vbCrLf & "紅茶:1:25" & vbCrLf, "ADD", no(0) & ".txt")
+            s.Put("2026-12-15,10:05:00,O2,,,,,200,10,210,,,,0", "ADD", no(1) & ".txt")
+            s.Put("D0001,2026-12-16,2026-12-15,,1,20,1" & vbCrLf & "紅茶:1:20:1:x" & vbCrLf, "DISC", no(0) & ".txt")
+            s.Run()
+            Assert.Empty(Directory.GetFiles(s.Inv, "*", SearchOption.AllDirectories).Where(Function(f) f.Contains("ADD") OrElse f.Contains("DISC")))
+            Dim items = Function(n As String) svc.Invoices("12345678:" & n).Xml.Descendants("Description").Select(Function(d) d.Value).ToArray()
+            Assert.Equal({"牛肉麵", "紅茶"}, items(no(0)))
+            Assert.Equal({"餐飲費"}, items(no(1)))
+            Assert.Equal(no(0), CStr(svc.Allowances("12345678:D0001").Element("InvoiceNumber")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DuCancelsAndUndoesTheCancellation()
+        Dim s As New Shop()
+        Using svc As New Service(s.Port)
+            s.Calvonia()
+            s.Run("getnext", "2026,12")
+            Dim no = s.Numbers()(0)
+            s.Put(Line1, "ADD", no & ".txt")
+            s.Put("2026-12-15,2026-12-16,11:00:00,", "Void", no & ".DEL")
+            s.Put("x,2026-12-15,,2026-12-16,12:00:00,誤開", "Unvoid", no & ".RTN")
+            s.Run()
+            Assert.True(File.Exists(Path.Combine(s.Inv, "Void", no & ".DEL")))
+            Assert.True(File.Exists(Path.Combine(s.Inv, "Unvoid", no & ".RTN")))
+            Assert.False(svc.Invoices("12345678:" & no).Cancelled)
+            s.Run("du")
+            Assert.Empty(Directory.GetFiles(Path.Combine(s.Inv, "Void")))
+            Assert.Empty(Directory.GetFiles(Path.Combine(s.Inv, "Unvoid")))
+            Assert.True(svc.Invoices("12345678:" & no).Undone)
+        End Using
+    End Sub
+End Class
