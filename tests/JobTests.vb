@@ -1,5 +1,3 @@
-Imports InvoiceService
-
 ' One test a job, each through the real exe against the stand-in service on a free local port.
 Public Class JobTests
     Const Line1 = "2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0"

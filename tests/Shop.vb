@@ -26,6 +26,7 @@ Public Class Shop
             root = Path.GetDirectoryName(root.TrimEnd("/"c))
         Loop
         Directory.CreateDirectory(Home)
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Directory.Delete(Dir, True)
         For Each f In {"InvPost.exe", "InvPost.exe.config"}
             File.Copy(Path.Combine(root, "src", "bin", "Release", "net48", f), Path.Combine(Dir, f))
         Next
