@@ -49,6 +49,14 @@ Public Class Shop
         Ini("Mode=CALVONIA", "EndPoint=" & EndPoint, "InvE_Dir=" & Inv, "BNO=" & bno, "APIPassword=" & password)
     End Sub
 
+    ' Registry mode: the settings that the POS software keeps, and no office id yet.
+    Public Sub Registry(password As String)
+        Ini("EndPoint=" & EndPoint)
+        SetReg("SYS", "AP7", "WorkDir", Dir)
+        SetReg("BK3", "IP", "InvE_Dir", Inv)
+        SetReg("BK3", "IP", "APIPassword", password)
+    End Sub
+
     ' The invoice numbers of the block that a getnext run took.
     Public Function Numbers() As String()
         Dim f = Text("inv", "invNOBENext.txt").Split(","c)

@@ -12,8 +12,7 @@ Public Class StartTests
     <Fact>
     Public Sub NoOfficeIdStopsEveryJobButInit()
         Dim s As New Shop()
-        s.SetReg("SYS", "AP7", "WorkDir", s.Dir)
-        s.SetReg("BK3", "IP", "InvE_Dir", s.Inv)
+        s.Registry("pw1234")
         s.Run("getnext", "2026,12")
         Assert.Contains("未設定客戶統編或未做過初始化", s.Text("InvPostErr.txt"))
         Assert.False(File.Exists(Path.Combine(s.Inv, "invNOBENext.txt")))
