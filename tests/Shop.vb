@@ -11,12 +11,13 @@ Public Class Shop
     Public ReadOnly Port As Integer = FreePort()
     Public ReadOnly Property EndPoint As String = $"http://127.0.0.1:{Port}/InvoiceEntitySync/InvoiceAPI"
 
-    ' One X server for the whole run: WinForms under Mono needs a display.
+    ' One X server for the whole run (WinForms under Mono needs a display), with no reset when a
+    ' client leaves: during a reset it takes no one.
     Private Shared ReadOnly Display As String = StartXvfb()
 
     Private Shared Function StartXvfb() As String
-        Dim x = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp") With {.RedirectStandardOutput = True})
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() x.Kill()
+        Dim x = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -nolisten tcp -noreset") With {.RedirectStandardOutput = True})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Process.Start("kill", x.Id.ToString()).WaitForExit()
         Return ":" & x.StandardOutput.ReadLine() ' written once it takes clients
     End Function
 
@@ -90,16 +91,9 @@ Public Class Shop
         psi.Environment("DISPLAY") = Display
         psi.Environment("HOME") = Home
         psi.Environment("MONO_IOMAP") = "all"
-        psi.RedirectStandardError = True
-        ' Now and then Mono's WinForms finds no display at its start, before InvPost does anything:
-        ' that start is tried again.
-        For attempt = 1 To 3
-            Using p = Process.Start(psi)
-                Dim err = p.StandardError.ReadToEnd()
-                Assert.True(p.WaitForExit(120000), "InvPost.exe did not end")
-                If Not err.Contains("Could not open display") Then Exit For
-            End Using
-        Next
+        Using p = Process.Start(psi)
+            Assert.True(p.WaitForExit(120000), "InvPost.exe did not end")
+        End Using
     End Sub
 
     ' A file under the shop's folder, "" when it is not there.
