@@ -58,8 +58,9 @@ Public Class Shop
         SetReg("BK3", "IP", "APIPassword", password)
     End Sub
 
-    ' The invoice numbers of the block that a getnext run took.
-    Public Function Numbers() As String()
+    ' Runs getnext and gives the invoice numbers of the block it took.
+    Public Function GetNext() As String()
+        Run("getnext", "2026,12")
         Dim f = Text("inv", "invNOBENext.txt").Split(","c)
         Return Enumerable.Range(CInt(f(0).Substring(2)), 50).Select(Function(n) f(0).Substring(0, 2) & n.ToString("D8")).ToArray()
     End Function
