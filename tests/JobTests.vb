@@ -1,7 +1,5 @@
 ' One test a job, each through the real exe against the stand-in service on a free local port.
 Public Class JobTests
-    Const Line1 = "2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0"
-
     <Fact>
     Public Sub InitInCalvoniaMode()
         Dim s As New Shop()
@@ -51,7 +49,7 @@ Public Class JobTests
         Using svc As New Service(s.Port)
             s.Calvonia()
             Dim no = s.GetNext()
-            s.Put(Line1 & vbCrLf & "牛肉麵:1:80" & vbCrLf & "紅茶:1:25" & vbCrLf, "ADD", no(0) & ".txt")
+            s.Put(Shop.Line1 & vbCrLf & "牛肉麵:1:80" & vbCrLf & "紅茶:1:25" & vbCrLf, "ADD", no(0) & ".txt")
             s.Put("2026-12-15,10:05:00,O2,,,,,200,10,210,,,,0", "ADD", no(1) & ".txt")
             s.Put("D0001,2026-12-16,2026-12-15,,1,20,1" & vbCrLf & "紅茶:1:20:1:x" & vbCrLf, "DISC", no(0) & ".txt")
             s.Run()
@@ -69,7 +67,7 @@ Public Class JobTests
         Using svc As New Service(s.Port)
             s.Calvonia()
             Dim no = s.GetNext()(0)
-            s.Put(Line1, "ADD", no & ".txt")
+            s.Put(Shop.Line1, "ADD", no & ".txt")
             s.Put("2026-12-15,2026-12-16,11:00:00,", "Void", no & ".DEL")
             s.Put("x,2026-12-15,,2026-12-16,12:00:00,誤開", "Unvoid", no & ".RTN")
             s.Run()

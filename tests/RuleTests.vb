@@ -1,9 +1,5 @@
 ' The rules of src/fmMain.vb that the jobs rest on, through the real exe against the stand-in.
 Public Class RuleTests
-    Private Shared Function Line1(Optional rest As String = "100,5,105,,,,0") As String
-        Return "2026-12-15,10:00:00,O1,,,,," & rest
-    End Function
-
     <Fact>
     Public Sub RepliesCountedAsDoneRemoveTheFile()
         Dim s As New Shop()
@@ -11,8 +7,8 @@ Public Class RuleTests
             s.Calvonia()
             Dim no = s.GetNext()
             For pass = 1 To 2 ' the second time: S2, A6, C5
-                s.Put(Line1(), "ADD", no(0) & ".txt")
-                s.Put(Line1(), "ADD", no(1) & ".txt")
+                s.Put(Shop.Line1, "ADD", no(0) & ".txt")
+                s.Put(Shop.Line1, "ADD", no(1) & ".txt")
                 s.Put("D0001,2026-12-16,2026-12-15,,1,20,1" & vbCrLf & "紅茶:1:20:1:x", "DISC", no(0) & ".txt")
                 s.Put("2026-12-15,2026-12-16,11:00:00,", "Void", no(1) & ".DEL")
                 s.Run("du")
@@ -31,8 +27,8 @@ Public Class RuleTests
         Using svc As New Service(s.Port)
             s.Calvonia()
             Dim no = s.GetNext()
-            s.Put(Line1(), "ADD", "ZZ00000001.txt")
-            s.Put(Line1(), "ADD", no(0) & ".txt")
+            s.Put(Shop.Line1, "ADD", "ZZ00000001.txt")
+            s.Put(Shop.Line1, "ADD", no(0) & ".txt")
             s.Put("D0001,2026-12-16,2026-12-15,,1,30,1" & vbCrLf & "紅茶:1:20:1:x", "DISC", no(0) & ".txt")
             s.Run()
             Dim kept = Function(f As String) File.Exists(Path.Combine(s.Inv, f))
@@ -55,7 +51,7 @@ Public Class RuleTests
         Using svc As New Service(s.Port)
             s.Calvonia()
             Dim no = s.GetNext()
-            s.Put(Line1(), "ADD", no(0) & ".txt")
+            s.Put(Shop.Line1, "ADD", no(0) & ".txt")
             s.Put("2026-12-15,10:00:00,O2,,/ABC+123,,,50,0,50,,1,,50" & vbCrLf & "書:1:50", "ADD", no(1) & ".txt")
             s.Put("2026-12-15,10:00:00,O3,,,8585,5678,80,4,114,2,,,30" & vbCrLf & "麵:1:84" & vbCrLf & "菜:1:30:NT", "ADD", no(2) & ".txt")
             s.Put("2026-12-15,10:00:00,O4,,ABC123,,,100,5,105,,0,,0", "ADD", no(3) & ".txt")
@@ -115,8 +111,8 @@ Public Class RuleTests
             Dim branch = s.GetNext()(0)
             s.Calvonia()
             Dim own = s.GetNext()(0)
-            s.Put(Line1(), "ADD", $"11223344_{branch}.txt")
-            s.Put(Line1(), "ADD", own & ".txt")
+            s.Put(Shop.Line1, "ADD", $"11223344_{branch}.txt")
+            s.Put(Shop.Line1, "ADD", own & ".txt")
             s.Run()
             Assert.Equal({"11223344:" & branch, "12345678:" & own}, svc.Invoices.Keys.OrderBy(Function(k) k))
         End Using

@@ -4,6 +4,8 @@
 ' (Mono keeps GetSetting's registry there) and its own InvE_Dir. Run starts the exe as the shop's
 ' POS software does, as its own process under Xvfb with MONO_IOMAP=all.
 Public Class Shop
+    ' Line 1 of an ADD file: a taxed sale of 100 + 5, no carrier, no item lines.
+    Public Const Line1 = "2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0"
     Public ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "invpost-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Home As String = Path.Combine(Dir, "home")
     Public ReadOnly Inv As String = Path.Combine(Dir, "inv")

@@ -3,7 +3,7 @@ Public Class StartTests
     Public Sub UploadWithNoServiceKeepsTheFile()
         Dim s As New Shop()
         s.Calvonia()
-        s.Put("2026-12-15,10:00:00,O1,,,,,100,5,105,,,,0", "ADD", "AB12345000.txt")
+        s.Put(Shop.Line1, "ADD", "AB12345000.txt")
         s.Run()
         Assert.NotEqual("", s.Text("inv", "ADD", "AB12345000.txt"))
         Assert.Contains("IO錯誤/上傳失敗,發票號碼:AB12345000", s.Text("InvPostErr.txt"))
