@@ -150,6 +150,9 @@ Public Class fmMain
 
         If Not mbDU Then End
 
+        If Not DirExists(_invDir & "Void") Then
+            IO.Directory.CreateDirectory(_invDir & "Void")
+        End If
         stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Void", "*.DEL")
         For Each msFile In stems
             WriteLog("作廢發票:" & msFile)
