@@ -168,6 +168,9 @@ Public Class fmMain
             End If
         Next
 
+        If Not DirExists(_invDir & "Unvoid") Then
+            IO.Directory.CreateDirectory(_invDir & "Unvoid")
+        End If
         stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Unvoid", "*.RTN")
         For Each msFile In stems
             If SendReturnInv(msFile) Then

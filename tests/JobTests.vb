@@ -68,6 +68,15 @@ Public Class JobTests
             s.Calvonia()
             Dim no = s.GetNext()(0)
             s.Put(Shop.Line1, "ADD", no & ".txt")
+            s.Put("2026-12-15,2026-12-16,11:00:00", "Void", no & ".txt") ' too few fields: it stays
+            s.Run("du") ' no Unvoid folder: the Void file is no void-undo
+            Assert.DoesNotContain("欄位數少於6", s.Text("InvPost.log"))
+            Directory.Delete(Path.Combine(s.Inv, "Void"), True)
+            Dim disc = Path.Combine(s.Inv, "DISC", no & ".txt")
+            s.Put("D0001,2026-12-16,2026-12-15,,1,30,1" & vbCrLf & "紅茶:1:20:1:x", "DISC", no & ".txt") ' A7: it stays
+            s.Run("du") ' no Void folder: the allowance is no cancellation
+            Assert.True(File.Exists(disc))
+            File.Delete(disc)
             s.Put("2026-12-15,2026-12-16,11:00:00,", "Void", no & ".DEL")
             s.Put("x,2026-12-15,,2026-12-16,12:00:00,誤開", "Unvoid", no & ".RTN")
             s.Run()
