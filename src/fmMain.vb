@@ -1122,7 +1122,7 @@ ErrorHandler:
         End Select
     End Function
     Private Function writeLineXML(psTag As String, psData As String)
-        Return "<" & psTag & ">" & psData & "</" & psTag & ">"
+        Return "<" & psTag & ">" & Security.SecurityElement.Escape(psData) & "</" & psTag & ">"
     End Function
     Private Function GetFileText(psFile As String) As String
         If FileExists(psFile) = False Then
