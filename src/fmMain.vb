@@ -21,11 +21,12 @@ Public Class fmMain
         Dim msEndPoint As String
         msEndPoint = getIni("EndPoint")
         If msEndPoint = "" Then
-            msEndPoint = "http://invoice.syvovex.com.tw:80/InvoiceEntitySync/InvoiceAPI"
+            msEndPoint = "https://invoice.syvovex.com.tw/InvoiceEntitySync/InvoiceAPI"
         End If
         msMode = getIni("Mode")
         Dim eBinding As New System.ServiceModel.BasicHttpBinding
         eBinding.Name = "InvoiceAPIPortBinding"
+        If msEndPoint.ToLower.StartsWith("https:") Then eBinding.Security.Mode = System.ServiceModel.BasicHttpSecurityMode.Transport
         Dim eEndpointAddress As New System.ServiceModel.EndpointAddress(msEndPoint)
         _invClient = New SyvovexService.InvoiceAPIClient(eBinding, eEndpointAddress)
 
