@@ -939,7 +939,7 @@ ErrorHandler:
         End If
 
         WriteLog(msRes)
-        If msMode = "CALVONIA" Then
+        If msMode = "CALVONIA" OrElse msRes = "localerrormsg" OrElse msRes.ToLower = "error" Then
         Else
             SaveSetting("BK35", "IP", "ApplyNo", "") '20160308
         End If
