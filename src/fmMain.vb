@@ -200,7 +200,7 @@ ErrorHandler:
         Dim stTotalAmount As String, stSaleAmount As String, stTaxAmount As String, stFreeTaxAmount As String, stRandomNo As String, stTaxType As String
         Dim msRes As String, msLog As String = ""
         Dim stDtyp As String, stPayWay As String, stDonateMark As String, stCarrierType As String, stCarrierNo As String, stCarrierId1 As String, stCarrierId2 As String, stNPOBAN As String
-        Dim stInvypedate As String, stInvtime As String, stOrderId As String, stBuyerIdentifier As String
+        Dim stInvDate As String, stInvtime As String, stOrderId As String, stBuyerIdentifier As String
         Dim stName As String, stQty As String, stUnitPrice As String
         Dim stQuote As String
         Dim msOffice As String, msINo As String, msProduct As String
@@ -236,7 +236,7 @@ ErrorHandler:
             WriteLog("資料格式錯誤:" & psFile & " 欄位數少於14:" & stems.Length)
             Exit Function
         End If
-        stInvypedate = Trim(stems(0))
+        stInvDate = Trim(stems(0))
         stInvtime = Trim(stems(1))
         stOrderId = Trim(stems(2))
         stBuyerIdentifier = Trim(stems(3))
@@ -254,7 +254,7 @@ ErrorHandler:
         stTaxType = "1"
         miFreeTaxAmount = ValFS(stFreeTaxAmount)
         miTotal = ValFS(stTotalAmount)
-        stInvypedate = Replace(stInvypedate, "-", "/")  '20160120
+        stInvDate = Replace(stInvDate, "-", "/")  '20160120
         If miFreeTaxAmount > 0 Then
             If miFreeTaxAmount = miTotal Then
                 stTaxType = "3" '20160323
@@ -310,13 +310,13 @@ ErrorHandler:
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("InvoiceNumber", msINo))
         xmlContent.Append(vbCrLf)
-        xmlContent.Append(writeLineXML("InvoiceDate", stInvypedate))
+        xmlContent.Append(writeLineXML("InvoiceDate", stInvDate))
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("InvoiceTime", stInvtime)) '20160126
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("OrderId", stOrderId))
         xmlContent.Append(vbCrLf)
-        xmlContent.Append(writeLineXML("OrderDate", stInvypedate))
+        xmlContent.Append(writeLineXML("OrderDate", stInvDate))
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("BuyerIdentifier", stBuyerIdentifier))
         xmlContent.Append(vbCrLf)
@@ -461,7 +461,7 @@ ErrorHandler:
         Dim xmlContent As Text.StringBuilder
         Dim msAllowanceNo As String, msAllowanceDate As String
         Dim mstQuote As String
-        Dim msInvypedate As String, msBuyerIdentifier As String, msTaxType As String, msSaleAmount As String, msTaxAmount As String, msReason As String
+        Dim msInvDate As String, msBuyerIdentifier As String, msTaxType As String, msSaleAmount As String, msTaxAmount As String, msReason As String
         Dim msOffice As String, msINo As String, msProduct As String
         Dim miI As Integer, mdRowTotal As Decimal, mstRowTotal As String
         Dim mstData1 As String
@@ -497,7 +497,7 @@ ErrorHandler:
         End If
         msAllowanceNo = Trim(stems(0))
         msAllowanceDate = Trim(stems(1))
-        msInvypedate = Trim(stems(2))
+        msInvDate = Trim(stems(2))
         msBuyerIdentifier = Trim(stems(3))
         msTaxType = Trim(stems(4))
         msSaleAmount = Trim(stems(5))
@@ -505,7 +505,7 @@ ErrorHandler:
         msReason = ""
         If stems.Length > 7 Then msReason = Trim(stems(7))
         If msReason = "" Then msReason = "退回"
-        msInvypedate = Replace(msInvypedate, "-", "/")  '20160120
+        msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msAllowanceDate = Replace(msAllowanceDate, "-", "/")  '20160120
 
         xmlContent.Append("<?xml version=")
@@ -532,7 +532,7 @@ ErrorHandler:
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("InvoiceNumber", msINo))
         xmlContent.Append(vbCrLf)
-        xmlContent.Append(writeLineXML("InvoiceDate", msInvypedate))
+        xmlContent.Append(writeLineXML("InvoiceDate", msInvDate))
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("BuyerIdentifier", msBuyerIdentifier))
         xmlContent.Append(vbCrLf)
@@ -639,7 +639,7 @@ ErrorHandler:
         Dim mstData1 As String, mstData2 As String
         Dim stems() As String
         Dim xmlContent As Text.StringBuilder
-        Dim msInvypedate As String, msVoidDate As String, msVoidTime As String, msBuyerId As String
+        Dim msInvDate As String, msVoidDate As String, msVoidTime As String, msBuyerId As String
         Dim msQuote As String, msReason As String
         Dim msOffice As String, msINo As String, mstRes As String
         Dim msRemark As String
@@ -668,12 +668,12 @@ ErrorHandler:
             WriteLog("資料格式錯誤:" & psFile & " 欄位數少於6:" & stems.Length)
             Return False
         End If
-        msInvypedate = Trim(stems(1))
+        msInvDate = Trim(stems(1))
         msBuyerId = Trim(stems(2))
         msVoidDate = Trim(stems(3))
         msVoidTime = Trim(stems(4))
         msReason = Trim(stems(5))
-        msInvypedate = Replace(msInvypedate, "-", "/")  '20160120
+        msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msVoidDate = Replace(msVoidDate, "-", "/")  '20160120
         msRemark = ""
         If stems.Length >= 7 Then
@@ -702,7 +702,7 @@ ErrorHandler:
 
         xmlContent.Append(writeLineXML("InvoiceNumber", msINo))
         xmlContent.Append(vbCrLf)
-        xmlContent.Append(writeLineXML("InvoiceDate", msInvypedate)) '20160428
+        xmlContent.Append(writeLineXML("InvoiceDate", msInvDate)) '20160428
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("BuyerId", msBuyerId))
         xmlContent.Append(vbCrLf)
@@ -730,7 +730,7 @@ ErrorHandler:
         Dim msLog As String = ""
         Dim stems() As String
         Dim xmlContent As Text.StringBuilder
-        Dim msInvypedate As String, msCancelDate As String, msCancelTime As String, msBuyerId As String
+        Dim msInvDate As String, msCancelDate As String, msCancelTime As String, msBuyerId As String
         Dim msQuote As String
         Dim mstRes As String
         Dim mstData1 As String, mstData2 As String
@@ -759,11 +759,11 @@ ErrorHandler:
             WriteLog("資料格式錯誤:" & psFile & " 欄位數少於4:" & stems.Length)
             Exit Function
         End If
-        msInvypedate = Trim(stems(0))
+        msInvDate = Trim(stems(0))
         msCancelDate = Trim(stems(1))
         msCancelTime = Trim(stems(2))
         msBuyerId = Trim(stems(3))
-        msInvypedate = Replace(msInvypedate, "-", "/")  '20160120
+        msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msCancelDate = Replace(msCancelDate, "-", "/")  '20160120
 
         xmlContent = New Text.StringBuilder
@@ -788,7 +788,7 @@ ErrorHandler:
 
         xmlContent.Append(writeLineXML("InvoiceNumber", msINo))
         xmlContent.Append(vbCrLf)
-        xmlContent.Append(writeLineXML("InvoiceDate", msInvypedate))
+        xmlContent.Append(writeLineXML("InvoiceDate", msInvDate))
         xmlContent.Append(vbCrLf)
         xmlContent.Append(writeLineXML("BuyerId", msBuyerId))
         xmlContent.Append(vbCrLf)
