@@ -30,7 +30,7 @@ Public Class fmMain
         Dim eEndpointAddress As New System.ServiceModel.EndpointAddress(msEndPoint)
         _invClient = New SyvovexService.InvoiceAPIClient(eBinding, eEndpointAddress)
 
-        Dim stems As IEnumerable(Of String)
+        Dim stFiles As IEnumerable(Of String)
         Dim msFile As String
         Dim msDisc As String, msLog As String = ""
 
@@ -131,8 +131,8 @@ Public Class fmMain
             End
         End If
 
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "ADD", "*.txt")
-        For Each msFile In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "ADD", "*.txt")
+        For Each msFile In stFiles
             msLog = "上傳發票:" & msFile
             WriteLog(msLog, gLOGFile)
             If SendInvoice(msFile) Then
@@ -140,8 +140,8 @@ Public Class fmMain
             End If
         Next
 
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "DISC", "*.txt")
-        For Each msDisc In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "DISC", "*.txt")
+        For Each msDisc In stFiles
             msLog = "上傳折讓發票:" & msDisc
             WriteLog(msLog)
             If SendDiscInv(msDisc) Then
@@ -154,16 +154,16 @@ Public Class fmMain
         If Not DirExists(_invDir & "Void") Then
             IO.Directory.CreateDirectory(_invDir & "Void")
         End If
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Void", "*.DEL")
-        For Each msFile In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Void", "*.DEL")
+        For Each msFile In stFiles
             WriteLog("作廢發票:" & msFile)
             If SendDelInv(msFile) Then
                 IO.File.Delete(msFile)
             End If
         Next
 
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Void", "*.txt")
-        For Each msFile In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Void", "*.txt")
+        For Each msFile In stFiles
             If SendDelInv(msFile) Then
                 IO.File.Delete(msFile)
             End If
@@ -172,15 +172,15 @@ Public Class fmMain
         If Not DirExists(_invDir & "Unvoid") Then
             IO.Directory.CreateDirectory(_invDir & "Unvoid")
         End If
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Unvoid", "*.RTN")
-        For Each msFile In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Unvoid", "*.RTN")
+        For Each msFile In stFiles
             If SendReturnInv(msFile) Then
                 IO.File.Delete(msFile)
             End If
         Next
 
-        stems = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Unvoid", "*.txt")
-        For Each msFile In stems
+        stFiles = IO.Directory.EnumerateFiles(AddBackslash(_invDir, "\") & "Unvoid", "*.txt")
+        For Each msFile In stFiles
             If SendReturnInv(msFile) Then
                 IO.File.Delete(msFile)
             End If
@@ -194,7 +194,7 @@ ErrorHandler:
     End Sub
     Private Function SendInvoice(ByVal psFile As String) As Boolean
         On Error GoTo ErrorHandler
-        Dim stems() As String, stAll() As String
+        Dim stFields() As String, stAll() As String
         Dim xmlContent As Text.StringBuilder
         Dim miTotal As Integer, miFreeTaxAmount As Integer
         Dim stTotalAmount As String, stSaleAmount As String, stTaxAmount As String, stFreeTaxAmount As String, stRandomNo As String, stTaxType As String
@@ -211,12 +211,12 @@ ErrorHandler:
 
         SendInvoice = False
         mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stems = Split(mstData1, "_")
+        stFields = Split(mstData1, "_")
         msOffice = ""
         msINo = ""
-        If stems.Length >= 2 Then
-            msOffice = stems(0)
-            msINo = stems(1)
+        If stFields.Length >= 2 Then
+            msOffice = stFields(0)
+            msINo = stFields(1)
         Else
             msOffice = _officeid
             msINo = mstData1
@@ -231,25 +231,25 @@ ErrorHandler:
         stAll = Split(msProduct, vbCrLf)
         xmlContent = New Text.StringBuilder
         stQuote = Chr(34)
-        stems = Split(stAll(0), ",")
-        If stems.Length < 14 Then
-            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於14:" & stems.Length)
+        stFields = Split(stAll(0), ",")
+        If stFields.Length < 14 Then
+            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於14:" & stFields.Length)
             Exit Function
         End If
-        stInvDate = Trim(stems(0))
-        stInvtime = Trim(stems(1))
-        stOrderId = Trim(stems(2))
-        stBuyerIdentifier = Trim(stems(3))
-        stCarrierNo = Trim(stems(4))
-        stNPOBAN = Trim(stems(5))
-        stRandomNo = Trim(stems(6))
-        stSaleAmount = Trim(stems(7))
-        stTaxAmount = Trim(stems(8))
-        stTotalAmount = Trim(stems(9))
-        stPayWay = Trim(stems(10))
-        stCarrierType = Trim(stems(11))
-        stName = Trim(stems(12))
-        stFreeTaxAmount = Trim(stems(13))
+        stInvDate = Trim(stFields(0))
+        stInvtime = Trim(stFields(1))
+        stOrderId = Trim(stFields(2))
+        stBuyerIdentifier = Trim(stFields(3))
+        stCarrierNo = Trim(stFields(4))
+        stNPOBAN = Trim(stFields(5))
+        stRandomNo = Trim(stFields(6))
+        stSaleAmount = Trim(stFields(7))
+        stTaxAmount = Trim(stFields(8))
+        stTotalAmount = Trim(stFields(9))
+        stPayWay = Trim(stFields(10))
+        stCarrierType = Trim(stFields(11))
+        stName = Trim(stFields(12))
+        stFreeTaxAmount = Trim(stFields(13))
 
         stTaxType = "1"
         miFreeTaxAmount = ValFS(stFreeTaxAmount)
@@ -396,12 +396,12 @@ ErrorHandler:
                 If msLine.Trim = "" Then
                     Continue For
                 End If
-                stems = Split(msLine, ":")
-                stName = stems(0)
-                stQty = stems(1)
-                stUnitPrice = stems(2)
+                stFields = Split(msLine, ":")
+                stName = stFields(0)
+                stQty = stFields(1)
+                stUnitPrice = stFields(2)
                 stDtyp = ""
-                If stems.Length >= 4 Then stDtyp = stems(3)
+                If stFields.Length >= 4 Then stDtyp = stFields(3)
                 dcAmount = ValFS(stQty) * Val(stUnitPrice)
                 stAmount = dcAmount
                 xmlContent.Append("<ProductItem>")
@@ -457,7 +457,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim msRes As String, msLog As String = ""
-        Dim stems() As String, stAll() As String
+        Dim stFields() As String, stAll() As String
         Dim xmlContent As Text.StringBuilder
         Dim msAllowanceNo As String, msAllowanceDate As String
         Dim mstQuote As String
@@ -470,12 +470,12 @@ ErrorHandler:
 
         SendDiscInv = False
         mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stems = Split(mstData1, "_")
+        stFields = Split(mstData1, "_")
         msOffice = ""
         msINo = ""
-        If stems.Length >= 2 Then
-            msOffice = stems(0)
-            msINo = stems(1)
+        If stFields.Length >= 2 Then
+            msOffice = stFields(0)
+            msINo = stFields(1)
         Else
             msOffice = _officeid
             msINo = mstData1
@@ -490,20 +490,20 @@ ErrorHandler:
         stAll = Split(msProduct, vbCrLf)
         xmlContent = New Text.StringBuilder
         mstQuote = Chr(34)
-        stems = Split(stAll(0), ",")
-        If stems.Length < 7 Then
-            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於7:" & stems.Length)
+        stFields = Split(stAll(0), ",")
+        If stFields.Length < 7 Then
+            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於7:" & stFields.Length)
             Exit Function
         End If
-        msAllowanceNo = Trim(stems(0))
-        msAllowanceDate = Trim(stems(1))
-        msInvDate = Trim(stems(2))
-        msBuyerIdentifier = Trim(stems(3))
-        msTaxType = Trim(stems(4))
-        msSaleAmount = Trim(stems(5))
-        msTaxAmount = Trim(stems(6)) '20160421
+        msAllowanceNo = Trim(stFields(0))
+        msAllowanceDate = Trim(stFields(1))
+        msInvDate = Trim(stFields(2))
+        msBuyerIdentifier = Trim(stFields(3))
+        msTaxType = Trim(stFields(4))
+        msSaleAmount = Trim(stFields(5))
+        msTaxAmount = Trim(stFields(6)) '20160421
         msReason = ""
-        If stems.Length > 7 Then msReason = Trim(stems(7))
+        If stFields.Length > 7 Then msReason = Trim(stFields(7))
         If msReason = "" Then msReason = "退回"
         msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msAllowanceDate = Replace(msAllowanceDate, "-", "/")  '20160120
@@ -584,13 +584,13 @@ ErrorHandler:
                 If msTmp.Trim = "" Then
                     Continue For
                 End If
-                stems = Split(msTmp, ":")
-                msName = stems(0)
-                msPayWay = stems(1)
-                msMemo = stems(2)
-                msTax = stems(3)
+                stFields = Split(msTmp, ":")
+                msName = stFields(0)
+                msPayWay = stFields(1)
+                msMemo = stFields(2)
+                msTax = stFields(3)
                 If msTax = "NT" Then msTax = "0"
-                msInCheckData = stems(4)
+                msInCheckData = stFields(4)
                 mdRowTotal = ValFS(msPayWay) * ValFS(msMemo)
                 mstRowTotal = mdRowTotal
                 xmlContent.Append("<ProductItem>")
@@ -637,7 +637,7 @@ ErrorHandler:
     End Function
     Private Function SendReturnInv(psFile As String) As Boolean
         Dim mstData1 As String, mstData2 As String
-        Dim stems() As String
+        Dim stFields() As String
         Dim xmlContent As Text.StringBuilder
         Dim msInvDate As String, msVoidDate As String, msVoidTime As String, msBuyerId As String
         Dim msQuote As String, msReason As String
@@ -647,12 +647,12 @@ ErrorHandler:
 
 
         mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stems = Split(mstData1, "_")
+        stFields = Split(mstData1, "_")
         msOffice = ""
         msINo = ""
-        If stems.Length >= 2 Then
-            msOffice = stems(0)
-            msINo = stems(1)
+        If stFields.Length >= 2 Then
+            msOffice = stFields(0)
+            msINo = stFields(1)
         Else
             msOffice = _officeid
             msINo = mstData1
@@ -663,21 +663,21 @@ ErrorHandler:
             WriteLog("發票資料檔是空的")
             Return False
         End If
-        stems = mstData2.Split(",")
-        If stems.Length < 6 Then
-            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於6:" & stems.Length)
+        stFields = mstData2.Split(",")
+        If stFields.Length < 6 Then
+            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於6:" & stFields.Length)
             Return False
         End If
-        msInvDate = Trim(stems(1))
-        msBuyerId = Trim(stems(2))
-        msVoidDate = Trim(stems(3))
-        msVoidTime = Trim(stems(4))
-        msReason = Trim(stems(5))
+        msInvDate = Trim(stFields(1))
+        msBuyerId = Trim(stFields(2))
+        msVoidDate = Trim(stFields(3))
+        msVoidTime = Trim(stFields(4))
+        msReason = Trim(stFields(5))
         msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msVoidDate = Replace(msVoidDate, "-", "/")  '20160120
         msRemark = ""
-        If stems.Length >= 7 Then
-            msRemark = Trim(stems(6))
+        If stFields.Length >= 7 Then
+            msRemark = Trim(stFields(6))
         End If
         xmlContent = New Text.StringBuilder
         msQuote = Chr(34)
@@ -728,7 +728,7 @@ ErrorHandler:
     Private Function SendDelInv(psFile As String) As Boolean
         On Error GoTo ErrorHandler
         Dim msLog As String = ""
-        Dim stems() As String
+        Dim stFields() As String
         Dim xmlContent As Text.StringBuilder
         Dim msInvDate As String, msCancelDate As String, msCancelTime As String, msBuyerId As String
         Dim msQuote As String
@@ -738,12 +738,12 @@ ErrorHandler:
 
         SendDelInv = False
         mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stems = Split(mstData1, "_")
+        stFields = Split(mstData1, "_")
         msOffice = ""
         msINo = ""
-        If stems.Length >= 2 Then
-            msOffice = stems(0)
-            msINo = stems(1)
+        If stFields.Length >= 2 Then
+            msOffice = stFields(0)
+            msINo = stFields(1)
         Else
             msOffice = _officeid
             msINo = mstData1
@@ -754,15 +754,15 @@ ErrorHandler:
             WriteLog("發票資料檔是空的")
             Exit Function
         End If
-        stems = mstData2.Split(",")
-        If stems.Length < 4 Then
-            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於4:" & stems.Length)
+        stFields = mstData2.Split(",")
+        If stFields.Length < 4 Then
+            WriteLog("資料格式錯誤:" & psFile & " 欄位數少於4:" & stFields.Length)
             Exit Function
         End If
-        msInvDate = Trim(stems(0))
-        msCancelDate = Trim(stems(1))
-        msCancelTime = Trim(stems(2))
-        msBuyerId = Trim(stems(3))
+        msInvDate = Trim(stFields(0))
+        msCancelDate = Trim(stFields(1))
+        msCancelTime = Trim(stFields(2))
+        msBuyerId = Trim(stFields(3))
         msInvDate = Replace(msInvDate, "-", "/")  '20160120
         msCancelDate = Replace(msCancelDate, "-", "/")  '20160120
 
@@ -880,7 +880,7 @@ ErrorHandler:
     End Function
     Private Function GetInvNo(psFile As String, psYear As String, psTerm As String) As Boolean
         On Error GoTo ErrorHandler
-        Dim stems() As String
+        Dim stFields() As String
 
         GetInvNo = False
         Dim msMsg As String = ""
@@ -948,12 +948,12 @@ ErrorHandler:
             GoTo ExitPoint
         End If
 
-        stems = Split(msRes, ";")
+        stFields = Split(msRes, ";")
         Dim msDate As String, msS As String, msE As String
         Dim stData As String
-        msDate = stems(0)
-        msS = msDate & stems(1)
-        msE = msDate & stems(2)
+        msDate = stFields(0)
+        msS = msDate & stFields(1)
+        msE = msDate & stFields(2)
         stData = msS & "," & msE & "," & msApplyNo & "," & psYear & "," & psTerm
         If msMode = "CALVONIA" Then
         Else
