@@ -203,15 +203,15 @@ ErrorHandler:
         Dim stInvDate As String, stInvtime As String, stOrderId As String, stBuyerIdentifier As String
         Dim stName As String, stQty As String, stUnitPrice As String
         Dim stQuote As String
-        Dim msOffice As String, msINo As String, msProduct As String
+        Dim msOffice As String, msINo As String, msText As String
         Dim newArray() As String
         Dim miI As Integer, msLine As String, stAmount As String
-        Dim mstData1 As String, msINoFile As String
+        Dim msBaseName As String, msINoFile As String
         Dim dcAmount As Decimal
 
         SendInvoice = False
-        mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stFields = Split(mstData1, "_")
+        msBaseName = GetFileNameNoExt(GetFileName(psFile))
+        stFields = Split(msBaseName, "_")
         msOffice = ""
         msINo = ""
         If stFields.Length >= 2 Then
@@ -219,16 +219,16 @@ ErrorHandler:
             msINo = stFields(1)
         Else
             msOffice = _officeid
-            msINo = mstData1
+            msINo = msBaseName
         End If
 
-        msProduct = GetFileText(psFile)
-        If msProduct = "" Then
+        msText = GetFileText(psFile)
+        If msText = "" Then
             WriteLog("發票資料檔是空的")
             Exit Function
         End If
 
-        stAll = Split(msProduct, vbCrLf)
+        stAll = Split(msText, vbCrLf)
         xmlContent = New Text.StringBuilder
         stQuote = Chr(34)
         stFields = Split(stAll(0), ",")
@@ -462,15 +462,15 @@ ErrorHandler:
         Dim msAllowanceNo As String, msAllowanceDate As String
         Dim mstQuote As String
         Dim msInvDate As String, msBuyerIdentifier As String, msTaxType As String, msSaleAmount As String, msTaxAmount As String, msReason As String
-        Dim msOffice As String, msINo As String, msProduct As String
+        Dim msOffice As String, msINo As String, msText As String
         Dim miI As Integer, mdRowTotal As Decimal, mstRowTotal As String
-        Dim mstData1 As String
+        Dim msBaseName As String
         Dim msName As String, msPayWay As String, msMemo As String, msTax As String, msInCheckData As String
         Dim msTmp As String
 
         SendDiscInv = False
-        mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stFields = Split(mstData1, "_")
+        msBaseName = GetFileNameNoExt(GetFileName(psFile))
+        stFields = Split(msBaseName, "_")
         msOffice = ""
         msINo = ""
         If stFields.Length >= 2 Then
@@ -478,16 +478,16 @@ ErrorHandler:
             msINo = stFields(1)
         Else
             msOffice = _officeid
-            msINo = mstData1
+            msINo = msBaseName
         End If
 
-        msProduct = GetFileText(psFile)
-        If msProduct = "" Then
+        msText = GetFileText(psFile)
+        If msText = "" Then
             WriteLog("發票資料檔是空的")
             Exit Function
         End If
 
-        stAll = Split(msProduct, vbCrLf)
+        stAll = Split(msText, vbCrLf)
         xmlContent = New Text.StringBuilder
         mstQuote = Chr(34)
         stFields = Split(stAll(0), ",")
@@ -636,7 +636,7 @@ ErrorHandler:
         Resume Next
     End Function
     Private Function SendReturnInv(psFile As String) As Boolean
-        Dim mstData1 As String, mstData2 As String
+        Dim msBaseName As String, msText As String
         Dim stFields() As String
         Dim xmlContent As Text.StringBuilder
         Dim msInvDate As String, msVoidDate As String, msVoidTime As String, msBuyerId As String
@@ -646,8 +646,8 @@ ErrorHandler:
 
 
 
-        mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stFields = Split(mstData1, "_")
+        msBaseName = GetFileNameNoExt(GetFileName(psFile))
+        stFields = Split(msBaseName, "_")
         msOffice = ""
         msINo = ""
         If stFields.Length >= 2 Then
@@ -655,15 +655,15 @@ ErrorHandler:
             msINo = stFields(1)
         Else
             msOffice = _officeid
-            msINo = mstData1
+            msINo = msBaseName
         End If
 
-        mstData2 = GetFileText(psFile)
-        If mstData2 = "" Then
+        msText = GetFileText(psFile)
+        If msText = "" Then
             WriteLog("發票資料檔是空的")
             Return False
         End If
-        stFields = mstData2.Split(",")
+        stFields = msText.Split(",")
         If stFields.Length < 6 Then
             WriteLog("資料格式錯誤:" & psFile & " 欄位數少於6:" & stFields.Length)
             Return False
@@ -733,12 +733,12 @@ ErrorHandler:
         Dim msInvDate As String, msCancelDate As String, msCancelTime As String, msBuyerId As String
         Dim msQuote As String
         Dim mstRes As String
-        Dim mstData1 As String, mstData2 As String
+        Dim msBaseName As String, msText As String
         Dim msOffice As String, msINo As String
 
         SendDelInv = False
-        mstData1 = GetFileNameNoExt(GetFileName(psFile))
-        stFields = Split(mstData1, "_")
+        msBaseName = GetFileNameNoExt(GetFileName(psFile))
+        stFields = Split(msBaseName, "_")
         msOffice = ""
         msINo = ""
         If stFields.Length >= 2 Then
@@ -746,15 +746,15 @@ ErrorHandler:
             msINo = stFields(1)
         Else
             msOffice = _officeid
-            msINo = mstData1
+            msINo = msBaseName
         End If
 
-        mstData2 = GetFileText(psFile)
-        If mstData2 = "" Then
+        msText = GetFileText(psFile)
+        If msText = "" Then
             WriteLog("發票資料檔是空的")
             Exit Function
         End If
-        stFields = mstData2.Split(",")
+        stFields = msText.Split(",")
         If stFields.Length < 4 Then
             WriteLog("資料格式錯誤:" & psFile & " 欄位數少於4:" & stFields.Length)
             Exit Function
@@ -1131,10 +1131,10 @@ ErrorHandler:
         End If
         Dim objReader As New IO.StreamReader(psFile, System.Text.Encoding.Default)
         Try
-            Dim mstData2 As String = ""
-            mstData2 = objReader.ReadToEnd()
+            Dim msText As String = ""
+            msText = objReader.ReadToEnd()
             objReader.Close()
-            Return mstData2
+            Return msText
         Catch ex As Exception
             If objReader IsNot Nothing Then objReader.Close()
             Return ""
