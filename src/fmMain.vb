@@ -204,7 +204,7 @@ ErrorHandler:
         Dim stName As String, stQty As String, stUnitPrice As String
         Dim stQuote As String
         Dim msOffice As String, msINo As String, msText As String
-        Dim newArray() As String
+        Dim stCarrierIds() As String
         Dim miI As Integer, msLine As String, stAmount As String
         Dim msBaseName As String, msINoFile As String
         Dim dcAmount As Decimal
@@ -284,10 +284,10 @@ ErrorHandler:
         stCarrierId2 = stCarrierNo
 
         If stCarrierType = "EK0002" Then
-            newArray = Split(stCarrierNo, "||")
-            If newArray.Length = 2 Then
-                stCarrierId1 = newArray(0)
-                stCarrierId2 = newArray(1)
+            stCarrierIds = Split(stCarrierNo, "||")
+            If stCarrierIds.Length = 2 Then
+                stCarrierId1 = stCarrierIds(0)
+                stCarrierId2 = stCarrierIds(1)
             End If
         End If
         '20160304 上傳發票的funcion，改為 : UploadInvoice in InvoiceAPI
@@ -465,8 +465,8 @@ ErrorHandler:
         Dim msOffice As String, msINo As String, msText As String
         Dim miI As Integer, mdRowTotal As Decimal, mstRowTotal As String
         Dim msBaseName As String
-        Dim msName As String, msPayWay As String, msMemo As String, msTax As String, msInCheckData As String
-        Dim msTmp As String
+        Dim msName As String, msQty As String, msUnitPrice As String, msTax As String, msInCheckData As String
+        Dim msLine As String
 
         SendDiscInv = False
         msBaseName = GetFileNameNoExt(GetFileName(psFile))
@@ -580,18 +580,18 @@ ErrorHandler:
 
         Else
             For miI = 1 To stAll.Length - 1
-                msTmp = stAll(miI)
-                If msTmp.Trim = "" Then
+                msLine = stAll(miI)
+                If msLine.Trim = "" Then
                     Continue For
                 End If
-                stFields = Split(msTmp, ":")
+                stFields = Split(msLine, ":")
                 msName = stFields(0)
-                msPayWay = stFields(1)
-                msMemo = stFields(2)
+                msQty = stFields(1)
+                msUnitPrice = stFields(2)
                 msTax = stFields(3)
                 If msTax = "NT" Then msTax = "0"
                 msInCheckData = stFields(4)
-                mdRowTotal = ValFS(msPayWay) * ValFS(msMemo)
+                mdRowTotal = ValFS(msQty) * ValFS(msUnitPrice)
                 mstRowTotal = mdRowTotal
                 xmlContent.Append("<ProductItem>")
                 xmlContent.Append(vbCrLf)
@@ -599,11 +599,11 @@ ErrorHandler:
                 xmlContent.Append(vbCrLf)
                 xmlContent.Append(writeLineXML("Description", msName))
                 xmlContent.Append(vbCrLf)
-                xmlContent.Append(writeLineXML("Quantity", msPayWay))
+                xmlContent.Append(writeLineXML("Quantity", msQty))
                 xmlContent.Append(vbCrLf)
                 xmlContent.Append(writeLineXML("Unit", ""))
                 xmlContent.Append(vbCrLf)
-                xmlContent.Append(writeLineXML("UnitPrice", msMemo))
+                xmlContent.Append(writeLineXML("UnitPrice", msUnitPrice))
                 xmlContent.Append(vbCrLf)
                 xmlContent.Append(writeLineXML("Amount", mstRowTotal))
                 xmlContent.Append(vbCrLf)
