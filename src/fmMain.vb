@@ -862,7 +862,7 @@ ErrorHandler:
     Private Function GetTag(psXMLData As String, psTag As String) As String
         On Error GoTo ErrorHandler
         GetTag = ""
-        Dim miStart As Integer, miEnd As Integer, miTagDataStart As String
+        Dim miStart As Integer, miEnd As Integer, miTagDataStart As Integer
         Dim msTagData As String
         miStart = InStr(1, psXMLData, psTag)
         miEnd = InStr(1, psXMLData, "/" & psTag)
