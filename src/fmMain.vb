@@ -885,8 +885,6 @@ ErrorHandler:
         GetInvNo = False
         Dim msMsg As String = ""
 
-        FileExists(psFile)
-
         psYear = ValFS(psYear) - 1911
 
         '20160104
